@@ -29,7 +29,7 @@ Partial Public Class MenuPage
         ' While the link stays hidden, this sheet cannot be loaded again from this form.
         LinkLabel7.Visible = False
         My.Forms.GridData.Show()
-        My.Forms.GridData.LoadDatagrid(dt, "TaxableTurnover_AcBook", Validate.RowErrAcBook, Validate.ColErrAcBook)
+        My.Forms.GridData.LoadDatagrid(dt, "TaxableTurnover_AcBook", ReturnForm24C.Validate.RowErrAcBook, ReturnForm24C.Validate.ColErrAcBook)
 
     End Sub
 
@@ -43,7 +43,7 @@ Partial Public Class MenuPage
 
         LinkLabel8.Visible = False
         My.Forms.GridData.Show()
-        My.Forms.GridData.LoadDatagrid(dt, "TaxableTurnover_NoAcBook", Validate.RowErrNoAcBook, Validate.ColErrNoAcBook)
+        My.Forms.GridData.LoadDatagrid(dt, "TaxableTurnover_NoAcBook", ReturnForm24C.Validate.RowErrNoAcBook, ReturnForm24C.Validate.ColErrNoAcBook)
 
     End Sub
 
@@ -54,7 +54,7 @@ Partial Public Class MenuPage
 
         LinkLabel9.Visible = False
         My.Forms.GridData.Show()
-        My.Forms.GridData.LoadDatagrid(dt, "TaxDeposit_BankOrTreasury", Validate.RowErrTaxBank, Validate.ColErrTaxBank)
+        My.Forms.GridData.LoadDatagrid(dt, "TaxDeposit_BankOrTreasury", ReturnForm24C.Validate.RowErrTaxBank, ReturnForm24C.Validate.ColErrTaxBank)
 
     End Sub
 
@@ -68,7 +68,7 @@ Partial Public Class MenuPage
 
         LinkLabel10.Visible = False
         My.Forms.GridData.Show()
-        My.Forms.GridData.LoadDatagrid(dt, "TaxDeposit_AdjustmentVouchers", Validate.RowErrTaxVoucher, Validate.ColErrTaxVoucher)
+        My.Forms.GridData.LoadDatagrid(dt, "TaxDeposit_AdjustmentVouchers", ReturnForm24C.Validate.RowErrTaxVoucher, ReturnForm24C.Validate.ColErrTaxVoucher)
 
     End Sub
 
@@ -82,7 +82,7 @@ Partial Public Class MenuPage
 
         LinkLabel11.Visible = False
         My.Forms.GridData.Show()
-        My.Forms.GridData.LoadDatagrid(dt, "TaxDeduction_AtSource", Validate.RowErrTaxSource, Validate.ColErrTaxSource)
+        My.Forms.GridData.LoadDatagrid(dt, "TaxDeduction_AtSource", ReturnForm24C.Validate.RowErrTaxSource, ReturnForm24C.Validate.ColErrTaxSource)
 
     End Sub
 
@@ -96,7 +96,7 @@ Partial Public Class MenuPage
 
         LinkLabel13.Visible = False
         My.Forms.GridData.Show()
-        My.Forms.GridData.LoadDatagrid(dt, "AnnexureC2", Validate.RowErrAnnexureC2, Validate.ColErrAnnexureC2)
+        My.Forms.GridData.LoadDatagrid(dt, "AnnexureC2", ReturnForm24C.Validate.RowErrAnnexureC2, ReturnForm24C.Validate.ColErrAnnexureC2)
 
     End Sub
 
@@ -111,7 +111,7 @@ Partial Public Class MenuPage
         LinkLabel14.Visible = False
         My.Forms.GridData.Show()
 
-        My.Forms.GridData.LoadDatagrid(dt, "AnnexureC3ITC", Validate.RowErrAnnexureC3ITC, Validate.ColErrAnnexureC3ITC)
+        My.Forms.GridData.LoadDatagrid(dt, "AnnexureC3ITC", ReturnForm24C.Validate.RowErrAnnexureC3ITC, ReturnForm24C.Validate.ColErrAnnexureC3ITC)
 
     End Sub
 
@@ -122,7 +122,7 @@ Partial Public Class MenuPage
         Dim FolderName As String = Trim(Path.GetDirectoryName(OpenFileDialog1.FileName).ToString + "\XML")
         ' On a mismatch only the message is set. The tab stays where it is and txtXml is left
         ' unchanged.
-        If Not (Validate.ValidateExcelData(FolderName)) Then
+        If Not (ReturnForm24C.Validate.ValidateExcelData(FolderName)) Then
             lblerr.Text = "Error: Tin Number/Assessment Year/Tax Period/Month/Quarter in Sheets do not match Tin Number/Assessment Year/Tax Period/Month/Quarter Main From, please correct it."
         Else
             Me.txtXml.Text = Path.GetDirectoryName(OpenFileDialog1.FileName).ToString + "\XML"
@@ -158,7 +158,7 @@ Partial Public Class MenuPage
         Dim inetAvailable As Boolean = False
         Try
             Dim Request As System.Net.HttpWebRequest
-            Request = System.Net.HttpWebRequest.Create("http://www.google.com")
+            Request = System.Net.HttpWebRequest.Create(My.Settings.InternetCheckUrl)
             Dim Response As System.Net.HttpWebResponse = Request.GetResponse
             Request.Abort()
             ' Only HTTP 200 counts. GetResponse throws a WebException for error statuses, and
@@ -262,7 +262,7 @@ Partial Public Class MenuPage
         LinkLabel15.Visible = False
         My.Forms.GridData.Show()
 
-        My.Forms.GridData.LoadDatagrid(dt, "AnnexureC3RITC", Validate.RowErrAnnexureC3RITC, Validate.ColErrAnnexureC3RITC)
+        My.Forms.GridData.LoadDatagrid(dt, "AnnexureC3RITC", ReturnForm24C.Validate.RowErrAnnexureC3RITC, ReturnForm24C.Validate.ColErrAnnexureC3RITC)
 
     End Sub
 

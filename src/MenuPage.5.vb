@@ -5,8 +5,8 @@ Imports System.Security.Cryptography
 Partial Public Class MenuPage
     Inherits System.Windows.Forms.Form
 
-    Dim FileUploadRef As FileUpload.UploadXmlFile
-    Public toolversion As String
+    Dim FileUploadRef As New FileUpload.UploadXmlFile
+    Public toolversion As String = My.Application.Info.Version.ToString()
 
 #Region " XML UPLOAD PART "
 

@@ -21,8 +21,8 @@ Partial Public Class MenuPage
     ''' <summary>
     ''' One table is shared by all handlers and replaced on every load.
     ''' </summary>
-    Dim dt As DataTable
-    Dim SqlDataFunctions As DataFunctions
+    Dim dt As New DataTable
+    Dim SqlDataFunctions As New DataFunctions
 
 
     ''' <summary>

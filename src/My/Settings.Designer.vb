@@ -53,6 +53,15 @@ Namespace My
                 Return CType(Me("ReturnForm24_FileUpload_UploadXmlFile"),String)
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.google.com")>  _
+        Public ReadOnly Property InternetCheckUrl() As String
+            Get
+                Return CType(Me("InternetCheckUrl"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
