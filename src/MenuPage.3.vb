@@ -68,6 +68,7 @@ Partial Public Class MenuPage
         Header.Add("Number")
         Header.Add("Number")
         Header.Add("Number")
+        Header.Add("Number")
 
         ' Lengths are kept as strings, not integers. A length of 15 is used for every amount
         ' column, and 8 is used for the commodity code.
@@ -79,6 +80,7 @@ Partial Public Class MenuPage
         DataLen.Add("8")
         DataLen.Add("15")
         DataLen.Add("8")
+        DataLen.Add("15")
         DataLen.Add("15")
         DataLen.Add("15")
         DataLen.Add("15")
@@ -117,7 +119,7 @@ Partial Public Class MenuPage
 
         ' An empty sheet is only flagged here. Validation still runs on it below.
         If dt.Rows.Count = 0 Then
-            Me.LinkLabel14.Text = "No Data"
+            Me.LinkLabel15.Text = "No Data"
         End If
 
 
