@@ -1,0 +1,49 @@
+Imports ReturnForm24C
+
+''' <summary>
+''' The "Validate Excel and Create ZIP" tab on the sample workbook, whose AnnexureC1 sheet holds
+''' one deliberate error (a Commodity Quantity of "12a" in its second record).
+''' </summary>
+Public Class ValidateTabTests
+
+    Private Shared ReadOnly SheetLinks As String() = {"lnkMainform", "lnkDtlPur", "lnkDtlPurUnReg", "lnkTaxAcBook", "lnkTaxNAcBook", "lnkCompTax", "lnkTaxBanx", "lnkTaxVoucher", "lnkTaxAtSource", "lnkAnnexureC1", "lnkAnnexureC2", "lnkAnnexureC3ITC", "lnkAnnexureC3RITC"}
+    Private Shared ReadOnly Sheets As String() = {"MainForm", "DetailOfPurchase_7a", "UnregisteredDealerPurchase_7b", "TaxableTurnover_AcBook", "TaxableTurnover_NoAcBook", "ComputationOfTax", "TaxDeposit_BankOrTreasury", "TaxDeposit_AdjustmentVouchers", "TaxDeduction_AtSource", "AnnexureC1", "AnnexureC2", "AnnexureC3ITC", "AnnexureC3RITC"}
+
+    <Fact>
+    Public Sub EverySheetIsValidatedAndTheErrorCorrectedInTheGrid()
+        Dim Book As String = CopySample()
+        Dim Dir As String = Path.GetDirectoryName(Book)
+        Dim Menu As MenuPage = OpenMenu(Book)
+        For Each Link As String In SheetLinks
+            Click(Menu, Link & "_LinkClicked")
+        Next
+
+        For Each Sheet As String In Sheets
+            Dim Valid As Boolean = Sheet <> "AnnexureC1"
+            Assert.Equal(Valid, File.Exists(Path.Combine(Dir, "XML", "Form24C" & Sheet & ".xml")))
+            Assert.Equal(Valid, File.Exists(Path.Combine(Dir, "ZIP", "Form24C" & Sheet & ".zip")))
+            Assert.Equal(Not Valid, File.Exists(Path.Combine(Dir, "Form24CErrors", "Form24C" & Sheet & ".txt")))
+        Next
+        Assert.Contains("Commodity Quantity Must be Numeric", File.ReadAllText(Path.Combine(Dir, "Form24CErrors", "Form24CAnnexureC1.txt")))
+        Assert.Equal("Remove Errors", Menu.LinkLabel12.Text)
+        Assert.Equal("Success", Menu.LinkLabel15.Text)
+        Assert.Contains("<RevAmount>", File.ReadAllText(Path.Combine(Dir, "XML", "Form24CAnnexureC3RITC.xml")))
+
+        ' "Remove Errors" opens the grid with the wrong cell marked; correcting it writes the XML.
+        Click(Menu, "LinkLabel12_LinkClicked")
+        Dim Grid As GridData = Application.OpenForms.OfType(Of GridData)().Single()
+        Assert.Equal(Color.Red, Grid.DataGridView1(11, 1).Style.BackColor)
+        Grid.DataGridView1(11, 1).Value = "12"
+        Click(Grid, "BtnChkData_Click")
+        Assert.True(File.Exists(Path.Combine(Dir, "XML", "Form24CAnnexureC1.xml")))
+        Assert.False(File.Exists(Path.Combine(Dir, "Form24CErrors", "Form24CAnnexureC1.txt")))
+        Grid.Close()
+
+        ' The arrow button cross-checks the sheets and moves on to the upload tab.
+        Click(Menu, "Button1_Click")
+        Assert.Equal(1, Menu.TabControl1.SelectedIndex)
+        Assert.Equal(Path.Combine(Dir, "XML").Replace("/", "\"), Menu.txtXml.Text.Replace("/", "\"))
+        Menu.Close()
+    End Sub
+
+End Class
