@@ -30,6 +30,13 @@ Module Helpers
         Return Menu
     End Function
 
+    ''' <summary>Clicks each sheet's "Validate and Create ZIP" link, the main form first.</summary>
+    Sub ValidateEverySheet(ByVal Menu As MenuPage)
+        For Each Link As String In {"lnkMainform", "lnkDtlPur", "lnkDtlPurUnReg", "lnkTaxAcBook", "lnkTaxNAcBook", "lnkCompTax", "lnkTaxBanx", "lnkTaxVoucher", "lnkTaxAtSource", "lnkAnnexureC1", "lnkAnnexureC2", "lnkAnnexureC3ITC", "lnkAnnexureC3RITC"}
+            Click(Menu, Link & "_LinkClicked")
+        Next
+    End Sub
+
     ''' <summary>Runs the named event handler of a form, as a click on its control does.</summary>
     Sub Click(ByVal Target As Object, ByVal Handler As String)
         Dim Method As MethodInfo = Target.GetType().GetMethod(Handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)

@@ -6,7 +6,6 @@ Imports ReturnForm24C
 ''' </summary>
 Public Class ValidateTabTests
 
-    Private Shared ReadOnly SheetLinks As String() = {"lnkMainform", "lnkDtlPur", "lnkDtlPurUnReg", "lnkTaxAcBook", "lnkTaxNAcBook", "lnkCompTax", "lnkTaxBanx", "lnkTaxVoucher", "lnkTaxAtSource", "lnkAnnexureC1", "lnkAnnexureC2", "lnkAnnexureC3ITC", "lnkAnnexureC3RITC"}
     Private Shared ReadOnly Sheets As String() = {"MainForm", "DetailOfPurchase_7a", "UnregisteredDealerPurchase_7b", "TaxableTurnover_AcBook", "TaxableTurnover_NoAcBook", "ComputationOfTax", "TaxDeposit_BankOrTreasury", "TaxDeposit_AdjustmentVouchers", "TaxDeduction_AtSource", "AnnexureC1", "AnnexureC2", "AnnexureC3ITC", "AnnexureC3RITC"}
 
     <Fact>
@@ -14,9 +13,7 @@ Public Class ValidateTabTests
         Dim Book As String = CopySample()
         Dim Dir As String = Path.GetDirectoryName(Book)
         Dim Menu As MenuPage = OpenMenu(Book)
-        For Each Link As String In SheetLinks
-            Click(Menu, Link & "_LinkClicked")
-        Next
+        ValidateEverySheet(Menu)
 
         For Each Sheet As String In Sheets
             Dim Valid As Boolean = Sheet <> "AnnexureC1"
