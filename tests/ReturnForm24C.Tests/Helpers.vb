@@ -9,12 +9,12 @@ Imports ReturnForm24C
 ''' </summary>
 Module Helpers
 
-    ''' <summary>Copies the sample workbook into a new folder and returns its path.</summary>
-    Function CopySample(Optional ByVal Name As String = "ReturnForm24C.xls") As String
+    ''' <summary>Copies a workbook (by default the sample) into a new folder and returns its path.</summary>
+    Function CopySample(Optional ByVal Source As String = "ReturnForm24C.xls") As String
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "rf24c-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Dir)
-        Dim Book As String = Path.Combine(Dir, Name)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ReturnForm24C.xls"), Book)
+        Dim Book As String = Path.Combine(Dir, "ReturnForm24C.xls")
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Source), Book)
         Return Book
     End Function
 

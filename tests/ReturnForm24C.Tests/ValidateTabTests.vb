@@ -43,4 +43,40 @@ Public Class ValidateTabTests
         Menu.Close()
     End Sub
 
+    <Fact>
+    Public Sub AWorkbookOfAnotherNameIsRefused()
+        Dim Book As String = CopySample()
+        Dim Other As String = Path.Combine(Path.GetDirectoryName(Book), "Return.xls")
+        File.Move(Book, Other)
+        Dim Menu As MenuPage = OpenMenu(Other)
+        Assert.Equal({"Sorry, Incorrect file selected"}, Messages(Sub() Click(Menu, "lnkMainform_LinkClicked")))
+        Assert.False(Directory.Exists(Path.Combine(Path.GetDirectoryName(Other), "XML")))
+        Menu.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AnnexureC3RITCIsCheckedColumnByColumnInTheGridAndOnAnEmptySheet()
+        Dim Book As String = CopySample()
+        Dim Menu As MenuPage = OpenMenu(Book)
+        Click(Menu, "LinkLabel15_LinkClicked")
+        Dim Grid As GridData = Application.OpenForms.OfType(Of GridData)().Single()
+        Grid.DataGridView1(12, 0).Value = "abc"
+        Click(Grid, "BtnChkData_Click")
+        Assert.Equal(Color.Red, Grid.DataGridView1(12, 0).Style.BackColor)
+        Grid.DataGridView1(12, 0).Value = "250"
+        Click(Grid, "BtnChkData_Click")
+        Dim Xml As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(Book), "XML", "Form24CAnnexureC3RITC.xml"))
+        Assert.Contains("<Unit>KG</Unit>", Xml)
+        Assert.Contains("<RevAmount>250</RevAmount>", Xml)
+        Grid.Close()
+        Menu.Close()
+
+        ' An empty sheet is reported on its own status link, not on Annexure-C-3-ITC's.
+        Menu = OpenMenu(CopySample(Path.Combine("EmptyAnnexureC3RITC", "ReturnForm24C.xls")))
+        Click(Menu, "lnkAnnexureC3RITC_LinkClicked")
+        Assert.Equal("Pending", Menu.LinkLabel14.Text)
+        Assert.Equal("Remove Errors", Menu.LinkLabel15.Text)
+        Menu.Close()
+    End Sub
+
 End Class
