@@ -102,10 +102,18 @@ Public Class UploadTests
     End Sub
 
     <Fact>
-    Public Sub AWrongPasswordGetsTheServersRefusal()
+    Public Sub AWrongPasswordOrNoConnectionStopsTheUpload()
         Dim Menu As MenuPage = OpenMenu()
         Assert.Equal("", FileReturn(Menu, "wrong", False))
         Assert.Contains("Invalid Password", Menu.lblRcptMsg.Text)
+
+        Dim Reachable As String = ReturnForm24C.My.MySettings.Default.InternetCheckUrl
+        ReturnForm24C.My.MySettings.Default("InternetCheckUrl") = "http://127.0.0.1:9/"
+        Try
+            Assert.Equal({"You are NOT connected to Internet"}, Messages(Sub() FileReturn(Menu, EReturnFixture.Password, False)))
+        Finally
+            ReturnForm24C.My.MySettings.Default("InternetCheckUrl") = Reachable
+        End Try
         Menu.Close()
     End Sub
 

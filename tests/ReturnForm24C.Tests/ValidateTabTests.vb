@@ -44,6 +44,37 @@ Public Class ValidateTabTests
     End Sub
 
     <Fact>
+    Public Sub TheArrowButtonStopsOnASheetOfAnotherPeriod()
+        Dim Book As String = CopySample()
+        Dim Menu As MenuPage = OpenMenu(Book)
+        ValidateEverySheet(Menu)
+        Dim Sheet As String = Path.Combine(Path.GetDirectoryName(Book), "XML", "Form24CComputationOfTax.xml")
+        File.WriteAllText(Sheet, File.ReadAllText(Sheet).Replace("<Month>5</Month>", "<Month>6</Month>"))
+        Click(Menu, "Button1_Click")
+        Assert.StartsWith("Error: Tin Number/Assessment Year/Tax Period/Month/Quarter in Sheets do not match", Menu.lblerr.Text)
+        Assert.Equal(0, Menu.TabControl1.SelectedIndex)
+        Menu.Close()
+    End Sub
+
+    <Theory>
+    <InlineData("FuncYear", "2024-2026", 9, "Invalid Assessment Year")>
+    <InlineData("FuncYear", "2024/2025", 9, "format 2009-2010")>
+    <InlineData("FuncPeriod", "3", 1, "Quarter must be between 1 and 4")>
+    <InlineData("FuncTin", "9123456789", 11, "")>
+    <InlineData("FuncTin", "0912345678", 11, "Length of TIN Must be 11")>
+    <InlineData("FuncNumericChkWithMaxLen", "1,000", 15, "special characters")>
+    <InlineData("FuncNumericChkWithMaxLen", "-5", 15, "cannot be Negative")>
+    <InlineData("FuncNumericChkWithMaxLen", "1234567890123456", 15, "Must be maximum 15")>
+    <InlineData("FuncCommCode", "1001010", 8, "Must be 8")>
+    <InlineData("FuncDate", "2024-06-05", 10, "dd/mm/yyyy")>
+    Public Sub FieldRulesOfAMonthlyReturn(ByVal Rule As String, ByVal Value As String, ByVal Length As Integer, ByVal Message As String)
+        Validate.TinGlobal = "09123456789" : Validate.YearGlobal = Value : Validate.PeriodGlobal = "3"
+        Validate.MonthGlobal = "5" : Validate.QuarterGlobal = "0"
+        Dim Found As String = GetType(Validate).GetMethod(Rule).Invoke(Nothing, New Object() {Value, Length, If(Rule = "FuncYear", "Assessment Year", "TIN")})
+        If Message = "" Then Assert.Equal("", Found) Else Assert.Contains(Message, Found)
+    End Sub
+
+    <Fact>
     Public Sub AWorkbookOfAnotherNameIsRefused()
         Dim Book As String = CopySample()
         Dim Other As String = Path.Combine(Path.GetDirectoryName(Book), "Return.xls")
