@@ -10,7 +10,7 @@ Partial Public Class MenuPage
         ReturnForm24C.Validate.fso1 = New FileSystemObjectClass
         ' UCase makes the name test case-insensitive, and GetFileName drops the directory, so the
         ' workbook may sit in any folder as long as its file name matches.
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
         Else
             ' FolderExists is checked first because the Scripting runtime's CreateFolder raises an
@@ -130,7 +130,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkTaxVoucher_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxVoucher.LinkClicked
         ReturnForm24C.Validate.fso1 = New FileSystemObjectClass
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
         Else
             If ReturnForm24C.Validate.fso1.FolderExists(System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
@@ -217,7 +217,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkTaxAtSource_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxAtSource.LinkClicked
         ReturnForm24C.Validate.fso1 = New FileSystemObjectClass
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
         Else
             If ReturnForm24C.Validate.fso1.FolderExists(System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
@@ -306,7 +306,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkAnnexureC1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkAnnexureC1.LinkClicked
         ReturnForm24C.Validate.fso1 = New FileSystemObjectClass
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
         Else
             If ReturnForm24C.Validate.fso1.FolderExists(System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
@@ -428,7 +428,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkAnnexureC3ITC_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkAnnexureC3ITC.LinkClicked
         ReturnForm24C.Validate.fso1 = New FileSystemObjectClass
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
         Else
             If ReturnForm24C.Validate.fso1.FolderExists(System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then

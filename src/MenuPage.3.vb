@@ -11,7 +11,7 @@ Partial Public Class MenuPage
         ' Only the file name is compared, upper-cased so that case does not matter. The folder
         ' part of the path is ignored. Any name other than these two is rejected before any folder
         ' is created or any data is read.
-        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLXS" Then
+        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
             Exit Sub
         End If
@@ -147,7 +147,7 @@ Partial Public Class MenuPage
     Private Sub lnkDtlPurUnReg_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDtlPurUnReg.LinkClicked
         fso1 = CType(New FileSystemObject, FileSystemObject)
 
-        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLXS" Then
+        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
             Exit Sub
         End If
@@ -262,7 +262,7 @@ Partial Public Class MenuPage
     Private Sub lnkTaxAcBook_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxAcBook.LinkClicked
         fso1 = CType(New FileSystemObject, FileSystemObject)
 
-        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLXS" Then
+        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
             Exit Sub
         End If
@@ -427,7 +427,7 @@ Partial Public Class MenuPage
     Private Sub lnkAnnexureC2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkAnnexureC2.LinkClicked
         fso1 = CType(New FileSystemObject, FileSystemObject)
 
-        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLXS" Then
+        If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
             Exit Sub
         End If

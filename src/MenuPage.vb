@@ -50,7 +50,7 @@ Partial Public Class MenuPage
         ' UCase makes the name test case-insensitive, and And rejects the file only when it
         ' matches neither name. The dialog filter alone does not stop another file being chosen,
         ' so every handler repeats this test.
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
         ' The output folders are made next to the chosen workbook before any check runs, so the
         ' error files and XML have a folder to go to whichever sheet is checked first.
         If fso1.FolderExists(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
@@ -181,7 +181,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkDtlPur_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDtlPur.LinkClicked
         fso1 = New FileSystemObjectClass()
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
         If fso1.FolderExists(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
             fso1.CreateFolder(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors")
         End If
@@ -282,7 +282,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkTaxNAcBook_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxNAcBook.LinkClicked
         fso1 = New FileSystemObjectClass()
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
         If fso1.FolderExists(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
             fso1.CreateFolder(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors")
         End If
@@ -401,7 +401,7 @@ Partial Public Class MenuPage
     ''' </summary>
     Private Sub lnkCompTax_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCompTax.LinkClicked
         fso1 = New FileSystemObjectClass()
-        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLXS" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
+        If UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLS" And UCase(Path.GetFileName(OpenFileDialog1.FileName)) <> "RETURNFORM24C.XLSX" Then MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct") : Exit Sub
         If fso1.FolderExists(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors") = False Then
             fso1.CreateFolder(Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors")
         End If

@@ -9,11 +9,11 @@ Imports ReturnForm24C
 ''' </summary>
 Module Helpers
 
-    ''' <summary>Copies a workbook (by default the sample) into a new folder and returns its path.</summary>
+    ''' <summary>Copies a workbook (by default the sample) into a new folder, under its own file name, and returns its path.</summary>
     Function CopySample(Optional ByVal Source As String = "ReturnForm24C.xls") As String
         Dim Dir As String = Path.Combine(Path.GetTempPath(), "rf24c-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Dir)
-        Dim Book As String = Path.Combine(Dir, "ReturnForm24C.xls")
+        Dim Book As String = Path.Combine(Dir, Path.GetFileName(Source))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, Source), Book)
         Return Book
     End Function
