@@ -165,6 +165,9 @@ Partial Public Class MenuPage
 
             DirInfo = New IO.DirectoryInfo(Trim(txtXMLFold.Text))
             Files = DirInfo.GetFiles("*.xml")
+            ' The main form goes first: it checks the registration and sets the validity flag that
+            ' the other forms are sent with.
+            Files = Files.OrderBy(Function(f) UCase(f.Name) <> "FORM24CMAINFORM.XML").ToArray()
             lblmsg.Text = String.Empty
             For Each file In Files
                 IsValid = False

@@ -128,6 +128,8 @@ Public Class UploadTests
         Dim Lines As String() = Menu.txtmsg1.Text.Split({vbNewLine}, StringSplitOptions.RemoveEmptyEntries)
         Assert.Equal(Directory.GetFiles(Fx.XmlDir, "*.xml").Length, Lines.Length)
         Assert.All(Lines, Sub(Line) Assert.EndsWith(": Success", Line))
+        ' The main form goes first, whatever order the folder lists its files in.
+        Assert.StartsWith(">> Main Form", Lines(0))
 
         Menu.txtURcpt.Text = "99999999999999"
         Click(Menu, "Button4_Click")
