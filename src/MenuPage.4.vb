@@ -120,8 +120,8 @@ Partial Public Class MenuPage
         ' The output folder sits beside the chosen workbook, so C:\Returns\Q1.xls gives
         ' C:\Returns\XML.
         Dim FolderName As String = Trim(Path.GetDirectoryName(OpenFileDialog1.FileName).ToString + "\XML")
-        ' On a mismatch only the message is set. The tab stays where it is and txtXml is left
-        ' unchanged.
+        ' On a mismatch ValidateExcelData shows the sheets that differ and only the message is
+        ' set here. The tab stays where it is and txtXml is left unchanged.
         If Not (ReturnForm24C.Validate.ValidateExcelData(FolderName)) Then
             lblerr.Text = "Error: Tin Number/Assessment Year/Tax Period/Month/Quarter in Sheets do not match Tin Number/Assessment Year/Tax Period/Month/Quarter Main From, please correct it."
         Else

@@ -180,6 +180,10 @@ Module Validate
 
             XMLFile.WriteLine("<?xml version='1.0'?>")
             XMLFile.WriteLine("<" & XMLRootTag & ">")
+            ' FuncPeriod, reached at column 2 of row 0, compares against MonthGlobal and
+            ' QuarterGlobal, so this sheet's own month and quarter are read ahead.
+            MonthGlobal = Trim(IIf(IsDBNull(DTab.Rows(0).Item(3)), "", DTab.Rows(0).Item(3)))
+            QuarterGlobal = Trim(IIf(IsDBNull(DTab.Rows(0).Item(4)), "", DTab.Rows(0).Item(4)))
 
             For I = 0 To DTab.Rows.Count - 1
 
@@ -229,7 +233,7 @@ Module Validate
 
                     ' Columns with an empty ColumnName are still validated but left out of the
                     ' XML.
-                    If Not ColumnName.Item(J) = String.Empty Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & strLine & "</" & ColumnXmlTag.Item(J) & ">")
+                    If Not ColumnName.Item(J) = String.Empty Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & System.Security.SecurityElement.Escape(strLine) & "</" & ColumnXmlTag.Item(J) & ">")
 
                     If Not String.IsNullOrEmpty(ErrorMessage) Then
                         If errflag1 = False Then ErrorFile.WriteLine("Errors in Line Number : " & I + 2 & vbCrLf)
@@ -395,7 +399,7 @@ Module Validate
                 If ColumnType.Item(J) = "Type" Then ErrorMessage += FuncType(strLine, ColumnLength.Item(J), ColumnName.Item(J))
 
                 ' Rows with ColumnLength 0 are validated but not written to the XML.
-                If Not CInt(ColumnLength.Item(J)) = 0 Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & strLine & "</" & ColumnXmlTag.Item(J) & ">")
+                If Not CInt(ColumnLength.Item(J)) = 0 Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & System.Security.SecurityElement.Escape(strLine) & "</" & ColumnXmlTag.Item(J) & ">")
 
                 If Not String.IsNullOrEmpty(ErrorMessage) Then
                     If errflag1 = False Then ErrorFile.WriteLine("Errors in Line Number : " & J + 2 & vbCrLf)
@@ -461,6 +465,11 @@ Module Validate
             XMLFile.WriteLine("<" & XMLRootTag & ">")
             XMLFile.WriteLine("<Record>")
 
+            ' As in ChkMainForm, the month and quarter of rows 3 and 4 are read ahead for
+            ' FuncPeriod, reached at row 2.
+            MonthGlobal = Trim(IIf(IsDBNull(DTab.Rows(3).Item(1)), "", DTab.Rows(3).Item(1)))
+            QuarterGlobal = Trim(IIf(IsDBNull(DTab.Rows(4).Item(1)), "", DTab.Rows(4).Item(1)))
+
             For J = 0 To DTab.Rows.Count - 1
                 strLine = String.Empty
                 cnt1 = 0
@@ -469,9 +478,7 @@ Module Validate
                 strLine = Trim(IIf(IsDBNull(DTab.Rows(J).Item(1)), "", DTab.Rows(J).Item(1)))
 
 
-                ' Unlike ChkMainForm, the globals are not read ahead. When FuncPeriod runs it uses
-                ' MonthGlobal and QuarterGlobal as left by earlier rows of this sheet or by an
-                ' earlier call.
+                ' Each global is overwritten with this row's value just before its check.
                 If ColumnType.Item(J) = "TIN" Then
                     TinGlobal = strLine
                     ErrorMessage += FuncTin(strLine, ColumnLength.Item(J), ColumnName.Item(J))
@@ -502,7 +509,7 @@ Module Validate
                 If ColumnType.Item(J) = "CommCode" Then ErrorMessage += FuncCommCode(strLine, ColumnLength.Item(J), ColumnName.Item(J))
                 If ColumnType.Item(J) = "Type" Then ErrorMessage += FuncType(strLine, ColumnLength.Item(J), ColumnName.Item(J))
 
-                If Not CInt(ColumnLength.Item(J)) = 0 Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & strLine & "</" & ColumnXmlTag.Item(J) & ">")
+                If Not CInt(ColumnLength.Item(J)) = 0 Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & System.Security.SecurityElement.Escape(strLine) & "</" & ColumnXmlTag.Item(J) & ">")
 
                 If Not String.IsNullOrEmpty(ErrorMessage) Then
                     If errflag1 = False Then ErrorFile.WriteLine("Errors in Line Number : " & J + 2 & vbCrLf)
@@ -643,6 +650,9 @@ Module Validate
 
             XMLFile.WriteLine("<?xml version='1.0'?>")
             XMLFile.WriteLine("<" & XMLRootTag & ">")
+            ' As in CheckValues, this sheet's own month and quarter are read ahead for FuncPeriod.
+            MonthGlobal = Trim(IIf(IsDBNull(DTab.Rows(0).Item(3)), "", DTab.Rows(0).Item(3)))
+            QuarterGlobal = Trim(IIf(IsDBNull(DTab.Rows(0).Item(4)), "", DTab.Rows(0).Item(4)))
 
             For I = 0 To DTab.Rows.Count - 1
 
@@ -684,7 +694,7 @@ Module Validate
                     If ColumnType.Item(J) = "CommCode" Then ErrorMessage += FuncCommCode(strLine, ColumnLength.Item(J), ColumnName.Item(J))
                     If ColumnType.Item(J) = "Type" Then ErrorMessage += FuncType(strLine, ColumnLength.Item(J), ColumnName.Item(J))
 
-                    If Not ColumnName.Item(J) = String.Empty Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & strLine & "</" & ColumnXmlTag.Item(J) & ">")
+                    If Not ColumnName.Item(J) = String.Empty Then XMLFile.WriteLine("<" & ColumnXmlTag.Item(J) & ">" & System.Security.SecurityElement.Escape(strLine) & "</" & ColumnXmlTag.Item(J) & ">")
 
                     If Not String.IsNullOrEmpty(ErrorMessage) Then
                         If errflag1 = False Then ErrorFile.WriteLine("Errors in Line Number : " & I + 2 & vbCrLf)
@@ -763,7 +773,7 @@ Module Validate
 
     ''Check TIN Number'
 
-    Public Function FuncTin(ByVal DealerTin As String, ByVal FieldLength As Integer, ByVal FieldName As String) As String
+    Public Function FuncTin(ByRef DealerTin As String, ByVal FieldLength As Integer, ByVal FieldName As String) As String
         ' Returns the messages for one TIN value, or an empty string. The result lives in the
         ' shared FuncError, so callers must use it before calling another validator. Values arrive
         ' trimmed, so an all-space cell counts as blank. Only the field named exactly "Dealer TIN"
@@ -784,10 +794,11 @@ Module Validate
             If Not Len(DealerTin) = FieldLength Then
 
                 ' A 10-character value whose first character is not 0 gets no length error.
-                ' Instead ExcelValue receives it with a 0 prepended, e.g. 1234567890 becomes
-                ' 01234567890. The caller's value, and so the XML, keeps the 10-character form.
+                ' Instead it gets back the 0 that Excel drops from a number, e.g. 1234567890
+                ' becomes 01234567890, in the caller's value and so in the XML.
                 If Mid$(DealerTin, 1, 1) <> "0" And Len(DealerTin) = 10 Then
                     ExcelValue = "0" + DealerTin
+                    DealerTin = ExcelValue
                 Else
                     FuncError = FuncError & " Length of " & FieldName & " Must be " & FieldLength & vbCrLf
                 End If
@@ -1164,7 +1175,7 @@ Module Validate
     ''' inside a Check function.
     ''' </summary>
     Public Sub GenerateXML(ByVal RSData As String, ByVal TagXML As String)
-        XMLFile.WriteLine("<" & TagXML & ">" & Trim(RSData) & "</" & TagXML & ">")
+        XMLFile.WriteLine("<" & TagXML & ">" & System.Security.SecurityElement.Escape(Trim(RSData)) & "</" & TagXML & ">")
     End Sub
 
     ''' <summary>
@@ -1226,10 +1237,13 @@ Module Validate
         If Sheet = "AnnexureC3RITC" Then sqlSelect = "SELECT top 1 * FROM [AnnexureC3RITC$]"
 
         strExcelConn.Open()
-        cmd = New OleDbCommand(sqlSelect, strExcelConn)
-        da.SelectCommand = cmd
-        da.Fill(ds, "Data")
-        strExcelConn.Close()
+        Try
+            cmd = New OleDbCommand(sqlSelect, strExcelConn)
+            da.SelectCommand = cmd
+            da.Fill(ds, "Data")
+        Finally
+            strExcelConn.Close()
+        End Try
 
         If IIf(IsDBNull(ds.Tables("Data").Rows(0).Item(ColumnIndex)), "", ds.Tables("Data").Rows(0).Item(ColumnIndex)) = "PELREVEL123" Then
             Return True
@@ -1258,8 +1272,8 @@ Module Validate
     ''' <summary>
     ''' Cross-checks the first record of every sheet's XML in XMLPath against the main form. TIN,
     ''' year, period, month and quarter in columns 0 to 4 must match as exact text. XML files exist
-    ''' only for sheets that passed validation, so failed or absent sheets are skipped. Returns
-    ''' False when the main form is missing or any sheet differs.
+    ''' only for sheets that passed validation, so failed or absent sheets are skipped. Shows why
+    ''' and returns False when the main form is missing or any sheet differs.
     ''' </summary>
     Public Function ValidateExcelData(ByVal XMLPath As String) As Boolean
 
@@ -1494,6 +1508,8 @@ Module Validate
             End If
         End If
 
+        ' The sheets that differ are shown; a missing main form was shown above.
+        If Not ExcelData And dtReturnMain.Rows.Count > 0 Then MsgBox(errormsg)
         Return ExcelData
     End Function
 

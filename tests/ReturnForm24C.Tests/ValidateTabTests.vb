@@ -50,7 +50,7 @@ Public Class ValidateTabTests
         ValidateEverySheet(Menu)
         Dim Sheet As String = Path.Combine(Path.GetDirectoryName(Book), "XML", "Form24CComputationOfTax.xml")
         File.WriteAllText(Sheet, File.ReadAllText(Sheet).Replace("<Month>5</Month>", "<Month>6</Month>"))
-        Click(Menu, "Button1_Click")
+        Messages(Sub() Click(Menu, "Button1_Click"))
         Assert.StartsWith("Error: Tin Number/Assessment Year/Tax Period/Month/Quarter in Sheets do not match", Menu.lblerr.Text)
         Assert.Equal(0, Menu.TabControl1.SelectedIndex)
         Menu.Close()
@@ -75,7 +75,7 @@ Public Class ValidateTabTests
     End Sub
 
     <Fact>
-    Public Sub AWorkbookOfAnotherNameIsRefused()
+    Public Sub AWorkbookOfAnotherNameIsRefusedAndOneInTheNewerFormatTaken()
         Dim Book As String = CopySample()
         Dim Other As String = Path.Combine(Path.GetDirectoryName(Book), "Return.xls")
         File.Move(Book, Other)
@@ -83,6 +83,32 @@ Public Class ValidateTabTests
         Assert.Equal({"Sorry, Incorrect file selected"}, Messages(Sub() Click(Menu, "lnkMainform_LinkClicked")))
         Assert.False(Directory.Exists(Path.Combine(Path.GetDirectoryName(Other), "XML")))
         Menu.Close()
+
+        ' The sample saved as ReturnForm24C.xlsx passes every sheet's link.
+        Book = CopySample("ReturnForm24C.xlsx")
+        Menu = OpenMenu(Book)
+        Assert.Empty(Messages(Sub() ValidateEverySheet(Menu)))
+        Assert.Equal(Sheets.Length - 1, Directory.GetFiles(Path.Combine(Path.GetDirectoryName(Book), "XML")).Length)
+        Menu.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ASheetValidatedBeforeTheMainFormIsCheckedAgainstItsOwnMonthAndQuarter()
+        Dim Dir As String = Path.GetDirectoryName(CopySample())
+        Dim Menu As MenuPage = OpenMenu(Path.Combine(Dir, "ReturnForm24C.xls"))
+        ' As at the program's start, no sheet has left a month or quarter behind.
+        For Each Link As String In {"lnkDtlPur_LinkClicked", "lnkTaxAcBook_LinkClicked", "LinkLabel15_LinkClicked"}
+            Validate.MonthGlobal = Nothing : Validate.QuarterGlobal = Nothing
+            Click(Menu, Link)
+        Next
+        Dim Grid As GridData = Application.OpenForms.OfType(Of GridData)().Single()
+        Validate.MonthGlobal = Nothing : Validate.QuarterGlobal = Nothing
+        Click(Grid, "BtnChkData_Click")
+        Grid.Close()
+        Menu.Close()
+        For Each Sheet As String In {"DetailOfPurchase_7a", "TaxableTurnover_AcBook", "AnnexureC3RITC"}
+            Assert.True(File.Exists(Path.Combine(Dir, "XML", "Form24C" & Sheet & ".xml")), Sheet)
+        Next
     End Sub
 
     <Fact>
@@ -95,10 +121,15 @@ Public Class ValidateTabTests
         Click(Grid, "BtnChkData_Click")
         Assert.Equal(Color.Red, Grid.DataGridView1(12, 0).Style.BackColor)
         Grid.DataGridView1(12, 0).Value = "250"
+        ' A Dealer TIN typed as a number loses its leading zero, which goes back into the XML.
+        Grid.DataGridView1(0, 0).Value = "9123456789"
+        Grid.DataGridView1(0, 1).Value = "9123456789"
         Click(Grid, "BtnChkData_Click")
         Dim Xml As String = File.ReadAllText(Path.Combine(Path.GetDirectoryName(Book), "XML", "Form24CAnnexureC3RITC.xml"))
         Assert.Contains("<Unit>KG</Unit>", Xml)
         Assert.Contains("<RevAmount>250</RevAmount>", Xml)
+        Assert.Contains("<DealerTin>09123456789</DealerTin>", Xml)
+        Assert.DoesNotContain("<DealerTin>9123456789</DealerTin>", Xml)
         Grid.Close()
         Menu.Close()
 
