@@ -12,7 +12,6 @@ Module Validate
     ''' </summary>
     Private FuncError As String
     Private ErrorMessage As String
-    Private ExcelValue As String
     ''' <summary>
     ''' Reference header values for the sheet being checked. They are compared by FuncTin, FuncYear,
     ''' FuncPeriod, FuncMonth and FuncQuarter.
@@ -797,8 +796,7 @@ Module Validate
                 ' Instead it gets back the 0 that Excel drops from a number, e.g. 1234567890
                 ' becomes 01234567890, in the caller's value and so in the XML.
                 If Mid$(DealerTin, 1, 1) <> "0" And Len(DealerTin) = 10 Then
-                    ExcelValue = "0" + DealerTin
-                    DealerTin = ExcelValue
+                    DealerTin = "0" + DealerTin
                 Else
                     FuncError = FuncError & " Length of " & FieldName & " Must be " & FieldLength & vbCrLf
                 End If
