@@ -6,7 +6,7 @@ Partial Public Class MenuPage
     Private Sub lnkAnnexureC3RITC_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkAnnexureC3RITC.LinkClicked
         ' A new FileSystemObject is created on every click. It is used only for the folder checks
         ' below.
-        fso1 = CType(New FileSystemObject, FileSystemObject)
+        fso1 = New FileSystemObject
 
         ' Only the file name is compared, upper-cased so that case does not matter. The folder
         ' part of the path is ignored. Any name other than these two is rejected before any folder
@@ -125,14 +125,14 @@ Partial Public Class MenuPage
 
         ' On failure, the status link is enabled as "Remove Errors". On success, it is disabled
         ' and turned green, and the message points to the XML folder instead of the error folder.
-        If CheckValues(dt, Header, DataLen, ColumnNames, TagNames, "AnnexureC3RITC", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "Form24CErrors"
+        If CheckValues(dt, Header, DataLen, ColumnNames, TagNames, "AnnexureC3RITC", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             LinkLabel15.Enabled = True
             LinkLabel15.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel15.Enabled = False
@@ -145,7 +145,7 @@ Partial Public Class MenuPage
     End Sub
 
     Private Sub lnkDtlPurUnReg_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDtlPurUnReg.LinkClicked
-        fso1 = CType(New FileSystemObject, FileSystemObject)
+        fso1 = New FileSystemObject
 
         If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
@@ -238,8 +238,8 @@ Partial Public Class MenuPage
         End If
 
 
-        If CheckValues(dt, Header, DataLen, ColumnNames, TagNames, "UnregisteredDealerPurchase_7b", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "Form24CErrors"
+        If CheckValues(dt, Header, DataLen, ColumnNames, TagNames, "UnregisteredDealerPurchase_7b", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             ' LinkLabel6 becomes clickable only here. Its handler below opens this sheet in the
@@ -247,7 +247,7 @@ Partial Public Class MenuPage
             LinkLabel6.Enabled = True
             LinkLabel6.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel6.Enabled = False
@@ -260,7 +260,7 @@ Partial Public Class MenuPage
     End Sub
 
     Private Sub lnkTaxAcBook_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxAcBook.LinkClicked
-        fso1 = CType(New FileSystemObject, FileSystemObject)
+        fso1 = New FileSystemObject
 
         If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
@@ -406,14 +406,14 @@ Partial Public Class MenuPage
 
         ' This sheet goes through its own checker, ChkTaxableTurnover_AcBook, instead of
         ' CheckValues, but it takes the same arguments and returns the same pass/fail result.
-        If ChkTaxableTurnover_AcBook(dt, Header, DataLen, ColumnNames, TagNames, "TaxableTurnover_AcBook", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "Form24CErrors"
+        If ChkTaxableTurnover_AcBook(dt, Header, DataLen, ColumnNames, TagNames, "TaxableTurnover_AcBook", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             LinkLabel7.Enabled = True
             LinkLabel7.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel7.Enabled = False
@@ -425,7 +425,7 @@ Partial Public Class MenuPage
     End Sub
 
     Private Sub lnkAnnexureC2_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkAnnexureC2.LinkClicked
-        fso1 = CType(New FileSystemObject, FileSystemObject)
+        fso1 = New FileSystemObject
 
         If Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLS" And Not UCase(Path.GetFileName(OpenFileDialog1.FileName)) = "RETURNFORM24C.XLSX" Then
             MsgBox("Sorry, Incorrect file selected", MsgBoxStyle.Critical, "File not correct")
@@ -565,14 +565,14 @@ Partial Public Class MenuPage
         End If
 
 
-        If CheckValues(dt, Header, DataLen, ColumnNames, TagNames, "AnnexureC2", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "Form24CErrors"
+        If CheckValues(dt, Header, DataLen, ColumnNames, TagNames, "AnnexureC2", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             LinkLabel13.Enabled = True
             LinkLabel13.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\" & "XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & "XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel13.Enabled = False

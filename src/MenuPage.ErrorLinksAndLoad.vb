@@ -119,16 +119,16 @@ Partial Public Class MenuPage
         Dim OpenXMLPath As String
         ' The output folder sits beside the chosen workbook, so C:\Returns\Q1.xls gives
         ' C:\Returns\XML.
-        Dim FolderName As String = Trim(Path.GetDirectoryName(OpenFileDialog1.FileName).ToString + "\XML")
+        Dim FolderName As String = Trim(Path.GetDirectoryName(OpenFileDialog1.FileName) + "\XML")
         ' On a mismatch ValidateExcelData shows the sheets that differ and only the message is
         ' set here. The tab stays where it is and txtXml is left unchanged.
         If Not (ReturnForm24C.Validate.ValidateExcelData(FolderName)) Then
             lblerr.Text = "Error: Tin Number/Assessment Year/Tax Period/Month/Quarter in Sheets do not match Tin Number/Assessment Year/Tax Period/Month/Quarter Main From, please correct it."
         Else
-            Me.txtXml.Text = Path.GetDirectoryName(OpenFileDialog1.FileName).ToString + "\XML"
+            Me.txtXml.Text = Path.GetDirectoryName(OpenFileDialog1.FileName) + "\XML"
             ' SelectTab takes a zero-based index, so 1 is the second tab.
             TabControl1.SelectTab(1)
-            OpenXMLPath = Path.GetDirectoryName(OpenFileDialog1.FileName).ToString + "\XML"
+            OpenXMLPath = Path.GetDirectoryName(OpenFileDialog1.FileName) + "\XML"
             txtXml.Text = OpenXMLPath
 
             TabControl1.SelectTab(1)

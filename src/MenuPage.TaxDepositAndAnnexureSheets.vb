@@ -47,7 +47,6 @@ Partial Public Class MenuPage
             Dim len As New ArrayList
             Dim hdr As New ArrayList
             Dim excelhdr As New ArrayList
-            Dim clrBrush As System.Drawing.Color
             ' The first five columns (TIN, assessment year, tax period, month, quarter) are the
             ' same in every sheet handled on this form, with lengths 11, 9, 1, 2 and 1.
             cno.Add("TIN")
@@ -99,8 +98,8 @@ Partial Public Class MenuPage
             End If
             ' CheckValues gets the workbook's folder, the parent of the Form24CErrors and XML
             ' folders created above, so those folders must be created before this call.
-            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "TaxDeposit_BankOrTreasury", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "TaxDeposit_BankOrTreasury", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
                 lblerr.ForeColor = Drawing.Color.Red
                 lblerr.Visible = True
                 ' On failure the paired status label stays enabled and reads "Remove Errors". On
@@ -109,7 +108,7 @@ Partial Public Class MenuPage
                 LinkLabel9.Enabled = True
                 LinkLabel9.Text = "Remove Errors"
             Else
-                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
                 lblerr.ForeColor = Drawing.Color.Green
                 lblerr.Visible = True
                 LinkLabel9.Enabled = False
@@ -157,7 +156,6 @@ Partial Public Class MenuPage
             Dim len As New ArrayList
             Dim hdr As New ArrayList
             Dim excelhdr As New ArrayList
-            Dim clrBrush As System.Drawing.Color
             cno.Add("TIN")
             cno.Add("AYear")
             cno.Add("TPeriod")
@@ -193,14 +191,14 @@ Partial Public Class MenuPage
             If dt.Rows.Count() = 0 Then
                 LinkLabel10.Text = "No Data"
             End If
-            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "TaxDeposit_AdjustmentVouchers", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "TaxDeposit_AdjustmentVouchers", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
                 lblerr.ForeColor = Drawing.Color.Red
                 lblerr.Visible = True
                 LinkLabel10.Enabled = True
                 LinkLabel10.Text = "Remove Errors"
             Else
-                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
                 lblerr.ForeColor = Drawing.Color.Green
                 lblerr.Visible = True
                 LinkLabel10.Enabled = False
@@ -244,7 +242,6 @@ Partial Public Class MenuPage
             Dim len As New ArrayList
             Dim hdr As New ArrayList
             Dim excelhdr As New ArrayList
-            Dim clrBrush As System.Drawing.Color
             cno.Add("TIN")
             cno.Add("AYear")
             cno.Add("TPeriod")
@@ -282,14 +279,14 @@ Partial Public Class MenuPage
             If dt.Rows.Count() = 0 Then
                 LinkLabel11.Text = "No Data"
             End If
-            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "TaxDeduction_AtSource", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "TaxDeduction_AtSource", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
                 lblerr.ForeColor = Drawing.Color.Red
                 lblerr.Visible = True
                 LinkLabel11.Enabled = True
                 LinkLabel11.Text = "Remove Errors"
             Else
-                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
                 lblerr.ForeColor = Drawing.Color.Green
                 lblerr.Visible = True
                 LinkLabel11.Enabled = False
@@ -333,7 +330,6 @@ Partial Public Class MenuPage
             Dim len As New ArrayList
             Dim hdr As New ArrayList
             Dim excelhdr As New ArrayList
-            Dim clrBrush As System.Drawing.Color
             cno.Add("TIN")
             cno.Add("AYear")
             cno.Add("TPeriod")
@@ -404,14 +400,14 @@ Partial Public Class MenuPage
             If dt.Rows.Count() = 0 Then
                 LinkLabel12.Text = "No Data"
             End If
-            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "AnnexureC1", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "AnnexureC1", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
                 lblerr.ForeColor = Drawing.Color.Red
                 lblerr.Visible = True
                 LinkLabel12.Enabled = True
                 LinkLabel12.Text = "Remove Errors"
             Else
-                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
                 lblerr.ForeColor = Drawing.Color.Green
                 lblerr.Visible = True
                 LinkLabel12.Enabled = False
@@ -455,7 +451,6 @@ Partial Public Class MenuPage
             Dim len As New ArrayList
             Dim hdr As New ArrayList
             Dim excelhdr As New ArrayList
-            Dim clrBrush As System.Drawing.Color
             cno.Add("TIN")
             cno.Add("AYear")
             cno.Add("TPeriod")
@@ -523,14 +518,14 @@ Partial Public Class MenuPage
             If dt.Rows.Count() = 0 Then
                 LinkLabel14.Text = "No Data"
             End If
-            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "AnnexureC3ITC", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+            If ReturnForm24C.Validate.CheckValues(dt, cno, len, hdr, excelhdr, "AnnexureC3ITC", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+                lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
                 lblerr.ForeColor = Drawing.Color.Red
                 lblerr.Visible = True
                 LinkLabel14.Enabled = True
                 LinkLabel14.Text = "Remove Errors"
             Else
-                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+                lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
                 lblerr.ForeColor = Drawing.Color.Green
                 lblerr.Visible = True
                 LinkLabel14.Enabled = False

@@ -11,14 +11,8 @@ Partial Public Class MenuPage
         Dim UPassword As String
         Dim mainItem As FileInfo
         Dim digiSign As Boolean
-        Dim issuedBy As String
         Dim randomno As String
-        Dim CertSerial As Object
-        Dim AlgoName As String
-        Dim ValidTo As Date
         Dim CertThumbprint As String
-        Dim itemList As Object
-        Dim ValidFrom As Date
         If Len(Trim(txtXml.Text)) = 0 Then
             MsgBox("Please Select XML Folder")
             Exit Sub
@@ -31,25 +25,15 @@ Partial Public Class MenuPage
             digiSign = True
             If CMBNew_DigiSign.SelectedIndex <> 0 Then
 
-                itemList = New List(Of ListItem)
-                Dim Cert As CAPICOM.Certificate
-                Cert = New CAPICOM.Certificate()
                 Dim MyStore As CAPICOM.Store
                 MyStore = New CAPICOM.Store()
-                CertSerial = New List(Of ListItem) 'To retrieve certificate serial Number
 
-                itemList.Add(New ListItem(0, "Select"))
                 MyStore.Open(CAPICOM.CAPICOM_STORE_LOCATION.CAPICOM_CURRENT_USER_STORE, "My", CAPICOM.CAPICOM_STORE_OPEN_MODE.CAPICOM_STORE_OPEN_READ_ONLY)
                 For Each CertItem As CAPICOM.Certificate In MyStore.Certificates
-                    Cert = CertItem
                     CertInfo = CertItem.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
-                    If (Trim(CMBNew_DigiSign.SelectedItem.text) = Trim(CertInfo) And Trim(CMBNew_DigiSign.SelectedItem.value) = CertItem.SerialNumber + "," + CertItem.Thumbprint.ToString()) Then
-                        ValidFrom = CDate(CertItem.ValidFromDate.ToString())
-                        ValidTo = CDate(CertItem.ValidToDate.ToString())
-                        CertThumbprint = CertItem.Thumbprint.ToString()
+                    If (Trim(CMBNew_DigiSign.SelectedItem.text) = Trim(CertInfo) And Trim(CMBNew_DigiSign.SelectedItem.value) = CertItem.SerialNumber + "," + CertItem.Thumbprint) Then
+                        CertThumbprint = CertItem.Thumbprint
                         SerialNo = CertItem.SerialNumber
-                        issuedBy = CertItem.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_ISSUER_DNS_NAME)
-                        AlgoName = CertItem.PublicKey.Algorithm.FriendlyName
                         Subject = CertItem.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
                     End If
                 Next
@@ -402,11 +386,8 @@ Partial Public Class MenuPage
         Dim CertThumbprint As String
         Dim CertSerialno As String
 
-        Dim Cert As CAPICOM.Certificate
-        Cert = New CAPICOM.Certificate()
         Dim MyStore As CAPICOM.Store
         MyStore = New CAPICOM.Store()
-        Dim CertSerial As Object = New List(Of ListItem) 'To retrieve certificate serial Number
         itemList.Add(New ListItem(0, "Select"))
         ' Input certificate store.
         MyStore.Open(CAPICOM.CAPICOM_STORE_LOCATION.CAPICOM_CURRENT_USER_STORE, "My", CAPICOM.CAPICOM_STORE_OPEN_MODE.CAPICOM_STORE_OPEN_READ_ONLY)
@@ -416,9 +397,8 @@ Partial Public Class MenuPage
             CertInfo = String.Empty
             CertThumbprint = String.Empty
             CertSerialno = String.Empty
-            Cert = CertItem
             CertInfo = CertItem.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
-            CertThumbprint = CertItem.Thumbprint.ToString()
+            CertThumbprint = CertItem.Thumbprint
             CertSerialno = CertItem.SerialNumber
             itemList.Add(New ListItem(CertSerialno + "," + CertThumbprint, CertInfo))
         Next

@@ -11,100 +11,81 @@ Partial Public Class MenuPage
 #Region " XML UPLOAD PART "
 
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
-        Dim Tol1, RandomVar As String
+        Dim UPassword, RandomVar As String
         Dim DirInfo As IO.DirectoryInfo
         Dim Files As IO.FileInfo()
         Dim file As IO.FileInfo
         Dim IsEncrypted As Boolean
         Dim strSerialNo, strThumbprint As String
-        Dim CertIssuerName, CertKeySizeValue, SignAlgoFName As String
         Dim CertSubjectName As String = String.Empty
         Dim SubjectName As String = String.Empty
-        Dim ValidFromDate, ValidToDate As System.DateTime
-        Dim objColl As Object
-        Dim signCertCol As Object
-        Dim oSigner As CAPICOM.Certificate
         Dim oStore As CAPICOM.Store
         Dim oCert As CAPICOM.Certificate
-        Dim IsValid As Boolean
         Dim xmlDoc As XmlDocument
         Dim records As XmlNodeList
         Dim strUserid As String
-        Dim fileRef As String
         Dim rootelem As XmlElement
         Dim mainfile As String
         Dim xmlDoc1 As XmlDocument
         Dim records1 As XmlNodeList
         Dim strUserid1 As String
-        Dim fileRef1 As String
         Dim rootelem1 As XmlElement
         Dim details As String
         Dim xmlDoc2 As XmlDocument
         Dim records2 As XmlNodeList
         Dim strUserid2 As String
-        Dim fileRef2 As String
         Dim rootelem2 As XmlElement
-        Dim part1 As String
+        Dim unregpurchase As String
         Dim xmlDoc3 As XmlDocument
         Dim records3 As XmlNodeList
         Dim strUserid3 As String
-        Dim fileRef3 As String
         Dim rootelem3 As XmlElement
         Dim taxable As String
         Dim xmlDoc4 As XmlDocument
         Dim records4 As XmlNodeList
         Dim strUserid4 As String
-        Dim fileRef4 As String
         Dim rootelem4 As XmlElement
         Dim taxablenoac As String
         Dim xmlDoc5 As XmlDocument
         Dim records5 As XmlNodeList
         Dim strUserid5 As String
-        Dim fileRef5 As String
         Dim rootelem5 As XmlElement
         Dim computation As String
         Dim xmlDoc6 As XmlDocument
         Dim records6 As XmlNodeList
         Dim strUserid6 As String
-        Dim fileRef6 As String
         Dim rootelem6 As XmlElement
         Dim banktreasury As String
         Dim xmlDoc7 As XmlDocument
         Dim records7 As XmlNodeList
         Dim strUserid7 As String
-        Dim fileRef7 As String
         Dim rootelem7 As XmlElement
         Dim adjustment As String
         Dim xmlDoc8 As XmlDocument
         Dim records8 As XmlNodeList
         Dim strUserid8 As String
-        Dim fileRef8 As String
         Dim rootelem8 As XmlElement
         Dim deduction As String
         Dim xmlDoc9 As XmlDocument
         Dim records9 As XmlNodeList
         Dim strUserid9 As String
-        Dim fileRef9 As String
         Dim rootelem9 As XmlElement
-        Dim cform9 As String
+        Dim annexurec1 As String
         Dim xmlDoc10 As XmlDocument
         Dim records10 As XmlNodeList
         Dim strUserid10 As String
-        Dim fileRef10 As String
         Dim rootelem10 As XmlElement
-        Dim cform10 As String
+        Dim annexurec2 As String
         Dim xmlDoc11 As XmlDocument
         Dim records11 As XmlNodeList
         Dim strUserid11 As String
-        Dim fileRef11 As String
         Dim rootelem11 As XmlElement
-        Dim cform11 As String
+        Dim annexurec3itc As String
         Dim xmlDoc12 As XmlDocument
         Dim records12 As XmlNodeList
         Dim strUserid12 As String
-        Dim fileRef12 As String
         Dim rootelem12 As XmlElement
-        Dim cform12 As String
+        Dim annexurec3ritc As String
 
         lblIsValid.Text = "False"
 
@@ -123,22 +104,13 @@ Partial Public Class MenuPage
             If CheckBox2.Checked = True Then
                 IsEncrypted = True
                 If CmbPendingDigiSign.SelectedIndex <> 0 Then
-                    objColl = New List(Of ListItem)
-                    oSigner = New CAPICOM.Certificate
                     oStore = New CAPICOM.Store
-                    signCertCol = New List(Of ListItem)
-                    objColl.Add(New ListItem(0, "Select"))
                     oStore.Open(CAPICOM.CAPICOM_STORE_LOCATION.CAPICOM_CURRENT_USER_STORE, "My", CAPICOM.CAPICOM_STORE_OPEN_MODE.CAPICOM_STORE_OPEN_READ_ONLY)
                     For Each oCert In oStore.Certificates
-                        oSigner = oCert
                         CertSubjectName = oCert.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
-                        If Trim(CmbPendingDigiSign.SelectedItem.text) = Trim(CertSubjectName) And Trim(CmbPendingDigiSign.SelectedItem.value) = oCert.SerialNumber + "," + oCert.Thumbprint.ToString() Then
-                            ValidFromDate = oCert.ValidFromDate.ToString()
-                            ValidToDate = oCert.ValidToDate.ToString()
-                            strThumbprint = oCert.Thumbprint.ToString()
+                        If Trim(CmbPendingDigiSign.SelectedItem.text) = Trim(CertSubjectName) And Trim(CmbPendingDigiSign.SelectedItem.value) = oCert.SerialNumber + "," + oCert.Thumbprint Then
+                            strThumbprint = oCert.Thumbprint
                             strSerialNo = oCert.SerialNumber
-                            CertIssuerName = oCert.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_ISSUER_DNS_NAME)
-                            SignAlgoFName = oCert.PublicKey().Algorithm.FriendlyName
                             SubjectName = oCert.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
                         End If
                     Next
@@ -170,7 +142,6 @@ Partial Public Class MenuPage
             Files = Files.OrderBy(Function(f) UCase(f.Name) <> "FORM24CMAINFORM.XML").ToArray()
             lblmsg.Text = String.Empty
             For Each file In Files
-                IsValid = False
                 'FORM-24C MAIN FORM
                 If UCase(file.Name) = "FORM24CMAINFORM.XML" Then
                     xmlDoc = New XmlDocument()
@@ -184,8 +155,8 @@ Partial Public Class MenuPage
                         Exit Sub
                     End If
 
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid)) & RandomVar))
-                    mainfile = FileUploadRef.New_UploadRemXmlFile(xmlDoc, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "FORM24CMAINFORM", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid)) & RandomVar))
+                    mainfile = FileUploadRef.New_UploadRemXmlFile(xmlDoc, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "FORM24CMAINFORM", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> Main Form : " + mainfile + vbNewLine
                     If UCase(mainfile) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -199,8 +170,8 @@ Partial Public Class MenuPage
                     rootelem1 = xmlDoc1.DocumentElement
                     records1 = rootelem1.GetElementsByTagName("Record")
                     strUserid1 = records1(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid1)) & RandomVar))
-                    details = FileUploadRef.New_UploadRemXmlFile(xmlDoc1, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CDetailOfPurchase_7a", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid1)) & RandomVar))
+                    details = FileUploadRef.New_UploadRemXmlFile(xmlDoc1, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CDetailOfPurchase_7a", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">>  FORM-24C DetailOfPurchase : " + details + vbNewLine
                     If UCase(details) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -214,10 +185,10 @@ Partial Public Class MenuPage
                     rootelem2 = xmlDoc2.DocumentElement
                     records2 = rootelem2.GetElementsByTagName("Record")
                     strUserid2 = records2(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid2)) & RandomVar))
-                    part1 = FileUploadRef.New_UploadRemXmlFile(xmlDoc2, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CUnregisteredDealerPurchase_7b", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
-                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C UnregisteredDealerPurchase : " + part1 + vbNewLine
-                    If UCase(part1) = "SUCCESS" Then
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid2)) & RandomVar))
+                    unregpurchase = FileUploadRef.New_UploadRemXmlFile(xmlDoc2, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CUnregisteredDealerPurchase_7b", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C UnregisteredDealerPurchase : " + unregpurchase + vbNewLine
+                    If UCase(unregpurchase) = "SUCCESS" Then
                         lblIsValid.Text = "True"
                     End If
                 End If
@@ -229,8 +200,8 @@ Partial Public Class MenuPage
                     rootelem3 = xmlDoc3.DocumentElement
                     records3 = rootelem3.GetElementsByTagName("Record")
                     strUserid3 = records3(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid3)) & RandomVar))
-                    taxable = FileUploadRef.New_UploadRemXmlFile(xmlDoc3, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxableTurnover_AcBook", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid3)) & RandomVar))
+                    taxable = FileUploadRef.New_UploadRemXmlFile(xmlDoc3, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxableTurnover_AcBook", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Taxable Turnover With AcBook : " + taxable + vbNewLine
                     If UCase(taxable) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -243,8 +214,8 @@ Partial Public Class MenuPage
                     rootelem4 = xmlDoc4.DocumentElement
                     records4 = rootelem4.GetElementsByTagName("Record")
                     strUserid4 = records4(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid4)) & RandomVar))
-                    taxablenoac = FileUploadRef.New_UploadRemXmlFile(xmlDoc4, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxableTurnover_NoAcBook", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid4)) & RandomVar))
+                    taxablenoac = FileUploadRef.New_UploadRemXmlFile(xmlDoc4, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxableTurnover_NoAcBook", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Taxable Turnover Without AcBook : " + taxablenoac + vbNewLine
                     If UCase(taxablenoac) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -257,8 +228,8 @@ Partial Public Class MenuPage
                     rootelem5 = xmlDoc5.DocumentElement
                     records5 = rootelem5.GetElementsByTagName("Record")
                     strUserid5 = records5(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid5)) & RandomVar))
-                    computation = FileUploadRef.New_UploadRemXmlFile(xmlDoc5, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CComputationOfTax", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid5)) & RandomVar))
+                    computation = FileUploadRef.New_UploadRemXmlFile(xmlDoc5, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CComputationOfTax", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Computation Of Tax : " + computation + vbNewLine
                     If UCase(computation) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -271,8 +242,8 @@ Partial Public Class MenuPage
                     rootelem6 = xmlDoc6.DocumentElement
                     records6 = rootelem6.GetElementsByTagName("Record")
                     strUserid6 = records6(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid6)) & RandomVar))
-                    banktreasury = FileUploadRef.New_UploadRemXmlFile(xmlDoc6, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxDeposit_BankOrTreasury", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid6)) & RandomVar))
+                    banktreasury = FileUploadRef.New_UploadRemXmlFile(xmlDoc6, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxDeposit_BankOrTreasury", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Tax Deposited in Bank Or Treasury : " + banktreasury + vbNewLine
                     If UCase(banktreasury) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -285,8 +256,8 @@ Partial Public Class MenuPage
                     rootelem7 = xmlDoc7.DocumentElement
                     records7 = rootelem7.GetElementsByTagName("Record")
                     strUserid7 = records7(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid7)) & RandomVar))
-                    adjustment = FileUploadRef.New_UploadRemXmlFile(xmlDoc7, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxDeposit_AdjustmentVouchers", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid7)) & RandomVar))
+                    adjustment = FileUploadRef.New_UploadRemXmlFile(xmlDoc7, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxDeposit_AdjustmentVouchers", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Tax Deposited through AdjustmentVouchers : " + adjustment + vbNewLine
                     If UCase(adjustment) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -299,8 +270,8 @@ Partial Public Class MenuPage
                     rootelem8 = xmlDoc8.DocumentElement
                     records8 = rootelem8.GetElementsByTagName("Record")
                     strUserid8 = records8(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid8)) & RandomVar))
-                    deduction = FileUploadRef.New_UploadRemXmlFile(xmlDoc8, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxDeduction_AtSource", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid8)) & RandomVar))
+                    deduction = FileUploadRef.New_UploadRemXmlFile(xmlDoc8, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CTaxDeduction_AtSource", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
                     txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Tax Deduction at Source : " + deduction + vbNewLine
                     If UCase(deduction) = "SUCCESS" Then
                         lblIsValid.Text = "True"
@@ -313,10 +284,10 @@ Partial Public Class MenuPage
                     rootelem9 = xmlDoc9.DocumentElement
                     records9 = rootelem9.GetElementsByTagName("Record")
                     strUserid9 = records9(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid9)) & RandomVar))
-                    cform9 = FileUploadRef.New_UploadRemXmlFile(xmlDoc9, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC1", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
-                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C1 : " + cform9 + vbNewLine
-                    If UCase(cform9) = "SUCCESS" Then
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid9)) & RandomVar))
+                    annexurec1 = FileUploadRef.New_UploadRemXmlFile(xmlDoc9, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC1", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C1 : " + annexurec1 + vbNewLine
+                    If UCase(annexurec1) = "SUCCESS" Then
                         lblIsValid.Text = "True"
                     End If
                 End If
@@ -327,10 +298,10 @@ Partial Public Class MenuPage
                     rootelem10 = xmlDoc10.DocumentElement
                     records10 = rootelem10.GetElementsByTagName("Record")
                     strUserid10 = records10(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid10)) & RandomVar))
-                    cform10 = FileUploadRef.New_UploadRemXmlFile(xmlDoc10, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC2", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
-                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C2 : " + cform10 + vbNewLine
-                    If UCase(cform10) = "SUCCESS" Then
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid10)) & RandomVar))
+                    annexurec2 = FileUploadRef.New_UploadRemXmlFile(xmlDoc10, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC2", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C2 : " + annexurec2 + vbNewLine
+                    If UCase(annexurec2) = "SUCCESS" Then
                         lblIsValid.Text = "True"
                     End If
                 End If
@@ -342,10 +313,10 @@ Partial Public Class MenuPage
                     rootelem11 = xmlDoc11.DocumentElement
                     records11 = rootelem11.GetElementsByTagName("Record")
                     strUserid11 = records11(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid11)) & RandomVar))
-                    cform11 = FileUploadRef.New_UploadRemXmlFile(xmlDoc11, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC3ITC", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
-                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C3-ITC : " + cform11 + vbNewLine
-                    If UCase(cform11) = "SUCCESS" Then
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid11)) & RandomVar))
+                    annexurec3itc = FileUploadRef.New_UploadRemXmlFile(xmlDoc11, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC3ITC", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C3-ITC : " + annexurec3itc + vbNewLine
+                    If UCase(annexurec3itc) = "SUCCESS" Then
                         lblIsValid.Text = "True"
                     End If
                 End If
@@ -358,10 +329,10 @@ Partial Public Class MenuPage
                     rootelem12 = xmlDoc12.DocumentElement
                     records12 = rootelem12.GetElementsByTagName("Record")
                     strUserid12 = records12(0).ChildNodes(0).InnerText.Trim
-                    Tol1 = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid12)) & RandomVar))
-                    cform12 = FileUploadRef.New_UploadRemXmlFile(xmlDoc12, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC3RITC", toolversion, Tol1, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
-                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C3-RITC  : " + cform12 + vbNewLine
-                    If UCase(cform12) = "SUCCESS" Then
+                    UPassword = UCase(GetMD5Hash(LCase(GetMD5Hash(txtUPwd.Text & strUserid12)) & RandomVar))
+                    annexurec3ritc = FileUploadRef.New_UploadRemXmlFile(xmlDoc12, Trim(txtURcpt.Text), "LOADFORM24CXMLFILE", "Form24CAnnexureC3RITC", toolversion, UPassword, RandomVar, lblIsValid.Text, IsEncrypted, strThumbprint, SubjectName, strSerialNo)
+                    txtmsg1.Text = txtmsg1.Text + ">> FORM-24C Annexure-C3-RITC  : " + annexurec3ritc + vbNewLine
+                    If UCase(annexurec3ritc) = "SUCCESS" Then
                         lblIsValid.Text = "True"
                     End If
                 End If

@@ -9,11 +9,11 @@ Imports System.Xml
 Partial Public Class MenuPage
     Inherits System.Windows.Forms.Form
 
-#Region "Registration"
+#Region "Zero Details Return"
     Private Sub Button2_Click(ByVal sender As System.Object,
                               ByVal e As System.EventArgs) Handles Button2.Click
         Dim SB As New System.Text.StringBuilder
-        Dim sXML_ As New XmlDocument
+        Dim ReturnXml As New XmlDocument
 
         Dim strTPeriod As String
         Dim M As String
@@ -23,10 +23,8 @@ Partial Public Class MenuPage
         Dim SendValue As String = String.Empty
         Dim RN As String = String.Empty
         Dim S As String = String.Empty
-        Dim T As Object = String.Empty
         Dim ser_num As Object = String.Empty
-        Dim Algorithm As Object = String.Empty
-        Dim CBoolean As Boolean
+        Dim DigiSign As Boolean
         Dim ThumbPr As Object = String.Empty
 
         If ValidateTIN(txtTIN.Text) = False Then
@@ -90,37 +88,22 @@ Partial Public Class MenuPage
             End If
 
             If Chk_ZeroR_DigiSign.Checked = True Then
-                CBoolean = True
+                DigiSign = True
 
                 If ddlZeroR_Digisign.SelectedIndex <> 0 Then
 
-                    Dim x As Object
-                    Dim y As Object = New List(Of ListItem)
-                    Dim CERTIFICATEOBJECT As CAPICOM.Certificate
                     Dim Certinfo As CAPICOM.Certificate
                     Dim Store As CAPICOM.Store
 
-                    CERTIFICATEOBJECT = New CAPICOM.Certificate
                     Store = New CAPICOM.Store
-
-                    x = New List(Of ListItem)
-
-
-                    y.Add(New ListItem(0, "Select"))
-
 
                     Store.Open(CAPICOM.CAPICOM_STORE_LOCATION.CAPICOM_CURRENT_USER_STORE, "My", CAPICOM.CAPICOM_STORE_OPEN_MODE.CAPICOM_STORE_OPEN_READ_ONLY)
 
                     For Each Certinfo In Store.Certificates
-                        CERTIFICATEOBJECT = Certinfo
                         S = Certinfo.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
-                        If Trim(ddlZeroR_Digisign.SelectedItem.text) = Trim(S) And Trim(ddlZeroR_Digisign.SelectedItem.value) = Certinfo.SerialNumber & "," & Certinfo.Thumbprint.ToString Then
-                            Dim vfd As Date = CType(Certinfo.ValidFromDate.ToString(), Date)
-                            Dim vtd As Date = CType(Certinfo.ValidToDate.ToString(), Date)
-                            ThumbPr = Certinfo.Thumbprint.ToString
+                        If Trim(ddlZeroR_Digisign.SelectedItem.text) = Trim(S) And Trim(ddlZeroR_Digisign.SelectedItem.value) = Certinfo.SerialNumber & "," & Certinfo.Thumbprint Then
+                            ThumbPr = Certinfo.Thumbprint
                             ser_num = Certinfo.SerialNumber
-                            T = Certinfo.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_ISSUER_DNS_NAME)
-                            Algorithm = Certinfo.PublicKey.Algorithm.FriendlyName
 
                             RN = Certinfo.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
 
@@ -135,7 +118,7 @@ Partial Public Class MenuPage
                 End If
             Else
 
-                CBoolean = False
+                DigiSign = False
 
             End If
 
@@ -164,13 +147,10 @@ Partial Public Class MenuPage
             SB.Append("</Record>")
             SB.Append("</Main_Form>")
 
-            sXML_.LoadXml(SB.ToString)
+            ReturnXml.LoadXml(SB.ToString)
 
-            ReceiptMessage = String.Empty
-
-
-            ReceiptMessage = FileUploadRef.ZeroReturnReceiptNo(sXML_, SendValue, SendString,
-                                                               "Form24CReturnMain", CBoolean,
+            ReceiptMessage = FileUploadRef.ZeroReturnReceiptNo(ReturnXml, SendValue, SendString,
+                                                               "Form24CReturnMain", DigiSign,
                                                                ThumbPr, RN, ser_num)
 
 
@@ -192,23 +172,13 @@ Partial Public Class MenuPage
     Private Sub ComboBox4_SelectedIndexChanged(ByVal sender As System.Object,
                                                ByVal e As System.EventArgs) Handles ComboBox4.SelectedIndexChanged
         If ComboBox4.SelectedIndex <> 0 Then
-            Dim x As Object
-            Dim y As Object = New List(Of ListItem)
-            Dim CERTIFICATEOBJECT As CAPICOM.Certificate
             Dim Certinfo As CAPICOM.Certificate
             Dim Store As CAPICOM.Store
             Dim cname As String
             Dim ThumbNail As String
             Dim sernum As String
 
-            CERTIFICATEOBJECT = New CAPICOM.Certificate
             Store = New CAPICOM.Store
-
-            x = New List(Of ListItem)
-
-
-            y.Add(New ListItem(0, "Select"))
-
 
             Store.Open(CAPICOM.CAPICOM_STORE_LOCATION.CAPICOM_CURRENT_USER_STORE, "My", CAPICOM.CAPICOM_STORE_OPEN_MODE.CAPICOM_STORE_OPEN_READ_ONLY)
 
@@ -217,16 +187,15 @@ Partial Public Class MenuPage
                 cname = String.Empty
                 ThumbNail = String.Empty
                 sernum = String.Empty
-                CERTIFICATEOBJECT = Certinfo
                 cname = Certinfo.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
-                ThumbNail = Certinfo.Thumbprint.ToString
+                ThumbNail = Certinfo.Thumbprint
                 sernum = Certinfo.SerialNumber
                 If Trim(ComboBox4.SelectedItem.text) = Trim(cname) And Trim(ComboBox4.SelectedItem.value) = sernum & "," & ThumbNail Then
-                    Label39.Text = cname.ToString
+                    Label39.Text = cname
                     Label42.Text = Certinfo.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_ISSUER_DNS_NAME)
                     Label44.Text = Certinfo.ValidFromDate.ToString()
                     Label48.Text = Certinfo.ValidToDate.ToString
-                    Label49.Text = Certinfo.Thumbprint.ToString
+                    Label49.Text = Certinfo.Thumbprint
                 End If
             Next
             Store.Close()
@@ -258,35 +227,27 @@ Partial Public Class MenuPage
             SendValue = UCase(GetMD5Hash(LCase(GetMD5Hash(txtDCPwd.Text & txt_tindr.Text)) & SendString))
             If ComboBox4.SelectedIndex <> 0 Then
 
-                Dim x As Object = New List(Of ListItem)
-                Dim CERTIFICATEOBJECT As CAPICOM.Certificate
                 Dim certobj As CAPICOM.Certificate
                 Dim Store As CAPICOM.Store
-                Dim listItems As Object
 
-                CERTIFICATEOBJECT = New CAPICOM.Certificate
                 Store = New CAPICOM.Store
 
-                listItems = New List(Of ListItem)
-                x.Add(New ListItem(0, "Select"))
                 Store.Open(CAPICOM.CAPICOM_STORE_LOCATION.CAPICOM_CURRENT_USER_STORE, "My", CAPICOM.CAPICOM_STORE_OPEN_MODE.CAPICOM_STORE_OPEN_READ_ONLY)
                 For Each certobj In Store.Certificates
-                    CERTIFICATEOBJECT = certobj
-
 
                     cname = certobj.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_SUBJECT_SIMPLE_NAME)
 
 
-                    If Trim(ComboBox4.SelectedItem.text) = Trim(cname) And Trim(ComboBox4.SelectedItem.value) = certobj.SerialNumber & "," & certobj.Thumbprint.ToString Then
-                        Label39.Text = cname.ToString
+                    If Trim(ComboBox4.SelectedItem.text) = Trim(cname) And Trim(ComboBox4.SelectedItem.value) = certobj.SerialNumber & "," & certobj.Thumbprint Then
+                        Label39.Text = cname
                         Label42.Text = certobj.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_ISSUER_DNS_NAME)
                         Label44.Text = certobj.ValidFromDate.ToString()
                         Label48.Text = certobj.ValidToDate.ToString
-                        Label49.Text = certobj.Thumbprint.ToString
+                        Label49.Text = certobj.Thumbprint
 
-                        vfd = CType(certobj.ValidFromDate.ToString(), Date)
-                        vtd = CType(certobj.ValidToDate.ToString(), Date)
-                        ThumbNail = certobj.Thumbprint.ToString
+                        vfd = certobj.ValidFromDate
+                        vtd = certobj.ValidToDate
+                        ThumbNail = certobj.Thumbprint
                         SerialNum = certobj.SerialNumber
                         T = certobj.GetInfo(CAPICOM.CAPICOM_CERT_INFO_TYPE.CAPICOM_CERT_INFO_ISSUER_DNS_NAME)
                         Algorithm = certobj.PublicKey.Algorithm.FriendlyName
@@ -295,8 +256,6 @@ Partial Public Class MenuPage
                 Next
 
                 Store.Close()
-                tpvf = String.Empty
-                tpvt = String.Empty
                 tpvf = vfd.Month & "/" & vfd.Day & "/" & vfd.Year
                 tpvt = vtd.Month & "/" & vtd.Day & "/" & vtd.Year
 

@@ -155,8 +155,8 @@ Partial Public Class MenuPage
         ColumnNames.Add("Net_itc_admissible")
 
         ' Main_Form is validated by ChkMainForm; the other sheets go through CheckValues.
-        If ChkMainForm(dt, Datatypey, LengthRestrict, ControlNames, ColumnNames, "Main_Form", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+        If ChkMainForm(dt, Datatypey, LengthRestrict, ControlNames, ColumnNames, "Main_Form", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             ' On failure the sheet's second link is left enabled and labelled for removing errors;
@@ -164,7 +164,7 @@ Partial Public Class MenuPage
             LinkLabel4.Enabled = True
             LinkLabel4.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel4.Enabled = False
@@ -260,14 +260,14 @@ Partial Public Class MenuPage
         ColumnNames7a.Add("pur_outup_total")
 
 
-        If CheckValues(dt, Datatypey7a, LengthRestrict7a, ControlNames7a, ColumnNames7a, "DetailOfPurchase_7a", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+        If CheckValues(dt, Datatypey7a, LengthRestrict7a, ControlNames7a, ColumnNames7a, "DetailOfPurchase_7a", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             LinkLabel5.Enabled = True
             LinkLabel5.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel5.Enabled = False
@@ -378,15 +378,15 @@ Partial Public Class MenuPage
             LinkLabel8.Text = "No Data"
         End If
 
-        If CheckValues(dt, Datatypetnab, LengthRestricttnab, ControlNamestnab, ColumnNamestnab, "TaxableTurnover_NoAcBook", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
+        If CheckValues(dt, Datatypetnab, LengthRestricttnab, ControlNamestnab, ColumnNamestnab, "TaxableTurnover_NoAcBook", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
 
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             LinkLabel8.Enabled = True
             LinkLabel8.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel8.Enabled = False
@@ -480,14 +480,14 @@ Partial Public Class MenuPage
 
         ' Errors go to Form24CErrors in the workbook's folder, which is the path shown to the
         ' user.
-        If CheckValues(dt, Datatypectax, LengthRestrictctax, ControlNamesctax, ColumnNamesctax, "ComputationOfTax", Path.GetDirectoryName(OpenFileDialog1.FileName).ToString()) = False Then
-            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\Form24CErrors"
+        If CheckValues(dt, Datatypectax, LengthRestrictctax, ControlNamesctax, ColumnNamesctax, "ComputationOfTax", Path.GetDirectoryName(OpenFileDialog1.FileName)) = False Then
+            lblerr.Text = "Error Found.Please refer to error file at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\Form24CErrors"
             lblerr.ForeColor = Drawing.Color.Red
             lblerr.Visible = True
             LinkLabel3.Enabled = True
             LinkLabel3.Text = "Remove Errors"
         Else
-            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName).ToString() & "\XML"
+            lblerr.Text = "XML Files created at " & Path.GetDirectoryName(OpenFileDialog1.FileName) & "\XML"
             lblerr.ForeColor = Drawing.Color.Green
             lblerr.Visible = True
             LinkLabel3.Enabled = False

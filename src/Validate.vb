@@ -85,9 +85,8 @@ Module Validate
     Public Function CheckValues(ByVal DTab As DataTable, ByVal ColumnType As ArrayList, ByVal ColumnLength As ArrayList, ByVal ColumnName As ArrayList, ByVal ColumnXmlTag As ArrayList, ByVal XMLRootTag As String, ByVal DirectoryName As String) As Boolean
         Dim errflag As Boolean = False
         Dim errflag1 As Boolean = False
-        Dim DelOnce As Boolean
         Dim strLine As String
-        Dim I, J, cnt1, cnt2, m, l As Integer
+        Dim I, J As Integer
 
         ' With no rows, nothing is created and the function falls through to return False, the
         ' Boolean default.
@@ -193,7 +192,6 @@ Module Validate
 
                 For J = 0 To ColumnType.Count - 1
                     strLine = String.Empty
-                    cnt1 = 0
                     ErrorMessage = String.Empty
 
                     ' Row 0, columns 0 to 4, sets the reference TIN, year, period, month and
@@ -328,9 +326,8 @@ Module Validate
     Public Function ChkMainForm(ByVal DTab As DataTable, ByVal ColumnType As ArrayList, ByVal ColumnLength As ArrayList, ByVal ColumnName As ArrayList, ByVal ColumnXmlTag As ArrayList, ByVal XMLRootTag As String, ByVal DirectoryName As String) As Boolean
         Dim errflag As Boolean = False
         Dim errflag1 As Boolean = False
-        Dim DelOnce As Boolean
         Dim strLine As String
-        Dim J, cnt1, cnt2 As Integer
+        Dim J As Integer
 
         If DTab.Rows.Count > 0 Then
             errflag1 = False
@@ -356,7 +353,6 @@ Module Validate
 
             For J = 0 To DTab.Rows.Count - 1
                 strLine = String.Empty
-                cnt1 = 0
                 ErrorMessage = String.Empty
 
                 strLine = Trim(IIf(IsDBNull(DTab.Rows(J).Item(1)), "", DTab.Rows(J).Item(1)))
@@ -448,9 +444,8 @@ Module Validate
     Public Function ChkTaxableTurnover_AcBook(ByVal DTab As DataTable, ByVal ColumnType As ArrayList, ByVal ColumnLength As ArrayList, ByVal ColumnName As ArrayList, ByVal ColumnXmlTag As ArrayList, ByVal XMLRootTag As String, ByVal DirectoryName As String) As Boolean
         Dim errflag As Boolean = False
         Dim errflag1 As Boolean = False
-        Dim DelOnce As Boolean
         Dim strLine As String
-        Dim J, cnt1, cnt2 As Integer
+        Dim J As Integer
 
         If DTab.Rows.Count > 0 Then
             errflag1 = False
@@ -471,7 +466,6 @@ Module Validate
 
             For J = 0 To DTab.Rows.Count - 1
                 strLine = String.Empty
-                cnt1 = 0
                 ErrorMessage = String.Empty
 
                 strLine = Trim(IIf(IsDBNull(DTab.Rows(J).Item(1)), "", DTab.Rows(J).Item(1)))
@@ -557,9 +551,8 @@ Module Validate
         ' the Main_Form file names differ.
         Dim errflag As Boolean = False
         Dim errflag1 As Boolean = False
-        Dim DelOnce As Boolean
         Dim strLine As String
-        Dim I, J, cnt1, cnt2, m, l As Integer
+        Dim I, J As Integer
 
         If DTab.Rows.Count > 0 Then
             Select Case XMLRootTag
@@ -660,7 +653,6 @@ Module Validate
 
                 For J = 0 To ColumnType.Count - 1
                     strLine = String.Empty
-                    cnt1 = 0
                     ErrorMessage = String.Empty
 
                     If I = 0 Then
@@ -1207,10 +1199,6 @@ Module Validate
     ''' throws when Rows(0) is read.
     ''' </summary>
     Public Function ChkValidExcelFile(ByVal file As String, ByVal Sheet As String, ByVal ColumnIndex As Integer) As Boolean
-        Dim vWorkSheetName As String
-        Dim strConnectionString As String
-        strConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + file + ";Extended Properties=" + ControlChars.Quote + "Excel 8.0;HDR=YES;IMEX=1;" + ControlChars.Quote + ";Persist Security Info=False"
-
         Dim strExcelConn As OleDbConnection = New OleDbConnection
         Dim cmd As OleDbCommand = New OleDbCommand
         Dim da As OleDbDataAdapter = New OleDbDataAdapter
@@ -1276,7 +1264,6 @@ Module Validate
     Public Function ValidateExcelData(ByVal XMLPath As String) As Boolean
 
         Dim redefile As FileInfo()
-        Dim strLine As String
         Dim errormsg As String = String.Empty
         Dim ds As New DataSet
         Dim dtReturnMain As New DataTable
