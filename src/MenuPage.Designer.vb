@@ -96,7 +96,7 @@ Partial Class MenuPage
         Me.lnkDtlPurUnReg = New System.Windows.Forms.LinkLabel()
         Me.lnkTaxNAcBook = New System.Windows.Forms.LinkLabel()
         Me.lnkCompTax = New System.Windows.Forms.LinkLabel()
-        Me.lnkTaxBanx = New System.Windows.Forms.LinkLabel()
+        Me.lnkTaxBank = New System.Windows.Forms.LinkLabel()
         Me.lnkTaxVoucher = New System.Windows.Forms.LinkLabel()
         Me.lnkTaxAtSource = New System.Windows.Forms.LinkLabel()
         Me.lnkAnnexureC1 = New System.Windows.Forms.LinkLabel()
@@ -658,7 +658,7 @@ Partial Class MenuPage
         Me.TabPage1.Controls.Add(Me.lnkDtlPurUnReg)
         Me.TabPage1.Controls.Add(Me.lnkTaxNAcBook)
         Me.TabPage1.Controls.Add(Me.lnkCompTax)
-        Me.TabPage1.Controls.Add(Me.lnkTaxBanx)
+        Me.TabPage1.Controls.Add(Me.lnkTaxBank)
         Me.TabPage1.Controls.Add(Me.lnkTaxVoucher)
         Me.TabPage1.Controls.Add(Me.lnkTaxAtSource)
         Me.TabPage1.Controls.Add(Me.lnkAnnexureC1)
@@ -959,15 +959,15 @@ Partial Class MenuPage
         Me.lnkCompTax.TabStop = True
         Me.lnkCompTax.Text = "Validate and Create ZIP"
         '
-        'lnkTaxBanx
+        'lnkTaxBank
         '
-        Me.lnkTaxBanx.AutoSize = True
-        Me.lnkTaxBanx.Location = New System.Drawing.Point(477, 295)
-        Me.lnkTaxBanx.Name = "lnkTaxBanx"
-        Me.lnkTaxBanx.Size = New System.Drawing.Size(145, 13)
-        Me.lnkTaxBanx.TabIndex = 68
-        Me.lnkTaxBanx.TabStop = True
-        Me.lnkTaxBanx.Text = "Validate and Create ZIP"
+        Me.lnkTaxBank.AutoSize = True
+        Me.lnkTaxBank.Location = New System.Drawing.Point(477, 295)
+        Me.lnkTaxBank.Name = "lnkTaxBank"
+        Me.lnkTaxBank.Size = New System.Drawing.Size(145, 13)
+        Me.lnkTaxBank.TabIndex = 68
+        Me.lnkTaxBank.TabStop = True
+        Me.lnkTaxBank.Text = "Validate and Create ZIP"
         '
         'lnkTaxVoucher
         '

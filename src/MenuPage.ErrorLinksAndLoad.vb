@@ -116,7 +116,6 @@ Partial Public Class MenuPage
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim OpenXMLPath As String
         ' The output folder sits beside the chosen workbook, so C:\Returns\Q1.xls gives
         ' C:\Returns\XML.
         Dim FolderName As String = Trim(Path.GetDirectoryName(OpenFileDialog1.FileName) + "\XML")
@@ -128,11 +127,6 @@ Partial Public Class MenuPage
             Me.txtXml.Text = Path.GetDirectoryName(OpenFileDialog1.FileName) + "\XML"
             ' SelectTab takes a zero-based index, so 1 is the second tab.
             TabControl1.SelectTab(1)
-            OpenXMLPath = Path.GetDirectoryName(OpenFileDialog1.FileName) + "\XML"
-            txtXml.Text = OpenXMLPath
-
-            TabControl1.SelectTab(1)
-
         End If
     End Sub
 
@@ -248,7 +242,7 @@ Partial Public Class MenuPage
 
     Private Sub Timer1_Tick(sender As System.Object, e As System.EventArgs) Handles Timer1.Tick
         Dim NetConnect As New ConnectQualityView
-        Dim bFlag As Boolean = NetConnect.CheckInetConnection()
+        NetConnect.CheckInetConnection()
     End Sub
 
     Private Sub LinkLabel15_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel15.LinkClicked

@@ -11,7 +11,7 @@ Partial Class MenuPage
     Friend WithEvents lnkDtlPurUnReg As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkTaxNAcBook As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkCompTax As System.Windows.Forms.LinkLabel
-    Friend WithEvents lnkTaxBanx As System.Windows.Forms.LinkLabel
+    Friend WithEvents lnkTaxBank As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkTaxVoucher As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkTaxAtSource As System.Windows.Forms.LinkLabel
     Friend WithEvents lnkAnnexureC1 As System.Windows.Forms.LinkLabel

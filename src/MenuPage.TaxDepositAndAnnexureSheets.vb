@@ -4,7 +4,7 @@ Imports Scripting
 Partial Public Class MenuPage
     Inherits System.Windows.Forms.Form
 
-    Private Sub lnkTaxBanx_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxBanx.LinkClicked
+    Private Sub lnkTaxBank_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkTaxBank.LinkClicked
         ' Every handler assigns a fresh instance to the shared Validate.fso1 before any folder
         ' call, so no handler depends on one left by another.
         ReturnForm24C.Validate.fso1 = New FileSystemObjectClass
@@ -103,7 +103,7 @@ Partial Public Class MenuPage
                 lblerr.ForeColor = Drawing.Color.Red
                 lblerr.Visible = True
                 ' On failure the paired status label stays enabled and reads "Remove Errors". On
-                ' success it is disabled, turned green and reads "Success". lnkTaxBanx is paired
+                ' success it is disabled, turned green and reads "Success". lnkTaxBank is paired
                 ' with LinkLabel9.
                 LinkLabel9.Enabled = True
                 LinkLabel9.Text = "Remove Errors"
@@ -119,7 +119,7 @@ Partial Public Class MenuPage
             ' sheet is processed once per form session. A wrong file name or the early Return on
             ' an invalid workbook both skip this line, which leaves the link enabled for another
             ' try.
-            lnkTaxBanx.Enabled = False
+            lnkTaxBank.Enabled = False
         End If
     End Sub
 

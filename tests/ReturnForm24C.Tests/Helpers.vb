@@ -32,7 +32,7 @@ Module Helpers
 
     ''' <summary>Clicks each sheet's "Validate and Create ZIP" link, the main form first.</summary>
     Sub ValidateEverySheet(ByVal Menu As MenuPage)
-        For Each Link As String In {"lnkMainform", "lnkDtlPur", "lnkDtlPurUnReg", "lnkTaxAcBook", "lnkTaxNAcBook", "lnkCompTax", "lnkTaxBanx", "lnkTaxVoucher", "lnkTaxAtSource", "lnkAnnexureC1", "lnkAnnexureC2", "lnkAnnexureC3ITC", "lnkAnnexureC3RITC"}
+        For Each Link As String In {"lnkMainform", "lnkDtlPur", "lnkDtlPurUnReg", "lnkTaxAcBook", "lnkTaxNAcBook", "lnkCompTax", "lnkTaxBank", "lnkTaxVoucher", "lnkTaxAtSource", "lnkAnnexureC1", "lnkAnnexureC2", "lnkAnnexureC3ITC", "lnkAnnexureC3RITC"}
             Click(Menu, Link & "_LinkClicked")
         Next
     End Sub
